@@ -11,7 +11,7 @@ namespace CometLib
     /// what lets _ICometEvents_Event hook managed handlers to the COM connection point.
     /// </summary>
     [Guid("41FF1E66-8778-42D0-B964-BC7634163106"), ClassInterface(ClassInterfaceType.None), ComSourceInterfaces("CometLib._ICometEvents\0\0"), TypeLibType(TypeLibTypeFlags.FCanCreate), ComImport]
-    public class CometFilesClass : ICometFiles, CometFiles, _ICometEvents_Event
+    public partial class CometFilesClass : ICometFiles, CometFiles, _ICometEvents_Event
     {
         /// <summary>
         /// Must run before any file call. Omitted optional arguments take the attribute defaults,

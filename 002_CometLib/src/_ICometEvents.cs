@@ -4,7 +4,6 @@ using System.Runtime.InteropServices;
 
 namespace CometLib
 {
-	[TypeLibType(TypeLibTypeFlags.FHidden)]
 	[ComVisible(false)]
 	public delegate void _ICometEvents_QDirChangedEventHandler([In][MarshalAs(UnmanagedType.BStr)] string QDirNames);
 	

@@ -859,7 +859,7 @@ ErrHand:
     'file name in Windows.
     ' get the extension of the file name, with its dot - this is assumed to be the format
     ' extension in DOS.
-    end11 = Mid(file, file.LastIndexOf(".") + 1).ToLower()
+    end11 = Path.GetExtension(file).ToLower()
 
     If end11 = ".obj" Then  'this is an object file type.
       ' For "PROG.OBJ", the object file is created as "PROG", while the bytes go to "PROG.OBJ",

@@ -1,0 +1,1 @@
+namespace CometLib { public class CometFilesStandIn {} }
