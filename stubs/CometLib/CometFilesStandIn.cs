@@ -212,11 +212,11 @@ namespace CometLib
 		}
 
 		/// <summary>
-		/// The DOS files that hold a Comet file's bytes: NAME, NAME.OBJ and NAME.Inn.
+		/// The DOS files, of those in a folder, that hold a Comet file's bytes: NAME, NAME.OBJ and NAME.Inn.
 		/// </summary>
-		private static IEnumerable<string> DosFiles(string folder, string name)
+		private static IEnumerable<string> DosFiles(string[] folderFiles, string name)
 		{
-			return System.IO.Directory.GetFiles(folder).Where(f =>
+			return folderFiles.Where(f =>
 			{
 				string n = System.IO.Path.GetFileName(f);
 				if (n.Length < name.Length || !n.StartsWith(name, StringComparison.OrdinalIgnoreCase))
@@ -296,7 +296,7 @@ namespace CometLib
 			}
 			files.Remove(info);
 			WriteQdir(folder, files);
-			foreach (string file in DosFiles(folder, FileName).ToList())
+			foreach (string file in DosFiles(System.IO.Directory.GetFiles(folder), FileName))
 			{
 				File.Delete(file);
 			}
@@ -390,6 +390,7 @@ namespace CometLib
 				.Where(i => string.Compare(i.KeyName, FileName, StringComparison.OrdinalIgnoreCase) >= 0).ToList();
 			int room = (buffer.Length - HeaderSize) / RecordLength;
 			int count = Math.Min(room, files.Count);
+			string[] folderFiles = System.IO.Directory.GetFiles(folder);
 			Array.Clear(buffer, 0, buffer.Length);
 			PutInt(buffer, 0, count);
 			PutInt(buffer, 4, RecordLength);
@@ -400,7 +401,7 @@ namespace CometLib
 				int at = HeaderSize + n * RecordLength;
 				long data = 0, keys = 0;
 				DateTime updated = DateTime.MinValue;
-				foreach (string file in DosFiles(folder, info.KeyName))
+				foreach (string file in DosFiles(folderFiles, info.KeyName))
 				{
 					var dos = new FileInfo(file);
 					if (System.IO.Path.GetExtension(file).StartsWith(".I", StringComparison.OrdinalIgnoreCase))
