@@ -84,8 +84,12 @@ namespace CometLib
 		{
 			lock (this)
 			{
-				// After the last remove the sink list is null, so a remove with no add since then
-				// fails here.
+				// Before the first add, and after the last remove, there is no sink list and nothing
+				// to detach.
+				if (m_aEventSinkHelpers == null)
+				{
+					return;
+				}
 				int aEventSinkCount = m_aEventSinkHelpers.Count;
 				for (int index = 0; index < aEventSinkCount; ++index)
 				{
