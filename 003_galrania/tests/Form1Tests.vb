@@ -99,6 +99,24 @@ Public Class Form1Tests
         End Using
     End Sub
 
+    ''' <summary>
+    ''' The copy carries the sub-keys the target created, and no sub-key files past them.
+    ''' </summary>
+    <Fact>
+    Public Sub CopyStopsAtTheFirstSubKeyTheTargetRefuses()
+        Using driver As New FormDriver()
+            FormDriver.PutFile(driver.Local("MAIN"), "EXT 36 20 4 0 BYNAME,4,4 BYNOTE,8,16 BYCODE,2,10", "", "ext data", ".I00", "primary", ".I01", "by name", ".I02", "by note", ".I03", "by code")
+            driver.Start()
+            driver.ChooseDir(1, "MAIN")
+            driver.ChooseDir(2, "PB2")
+            driver.SelectAll(1)
+            driver.Click("Button1")
+            Assert.Equal(New String() {"EXT 36 20 4 0 BYNAME,4,4"}, File.ReadAllLines(driver.Host("part2", "QDIR")))
+            Assert.Equal(New String() {"EXT", "EXT.I00", "EXT.I01", "QDIR"}, Directory.GetFiles(driver.Host("part2")).Select(Function(f) Path.GetFileName(f)).OrderBy(Function(n) n, StringComparer.Ordinal).ToArray())
+            Assert.Equal("by name", File.ReadAllText(driver.Host("part2", "EXT.I01")))
+        End Using
+    End Sub
+
     Private Shared Sub AssertSameFiles(ByVal fromDir As String, ByVal toDir As String, ByVal names As String())
         Dim sorted = Function(dir As String) File.ReadAllLines(Path.Combine(dir, "QDIR")).OrderBy(Function(l) l).ToArray()
         Assert.Equal(sorted(fromDir), sorted(toDir))

@@ -53,6 +53,8 @@ Public Class FormDriver
     ''' Shows the form started as "App.exe /NET:testhost /S:7" and waits for both logins.
     ''' </summary>
     Public Sub Start()
+        ' A control touched from another thread throws, as it does under a debugger.
+        Control.CheckForIllegalCrossThreadCalls = True
         mono_runtime_set_main_args(3, New String() {"App.exe", "/NET:testhost", "/S:7"})
         Form = New galrania.Form1()
         Form.Show()

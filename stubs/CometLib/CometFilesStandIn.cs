@@ -279,6 +279,11 @@ namespace CometLib
 			{
 				return Fail(CometErrors.excp11FileNotFound);
 			}
+			if (KeyPosition + KeySize > info.RecordSize)
+			{
+				// A sub-key is a field of the record.
+				return Fail(CometErrors.excp48InvalidCreateParameter);
+			}
 			info.SubKeys.Add(new CometFileInfo { KeyName = KeyName, KeySize = KeySize, KeyPosition = KeyPosition });
 			WriteQdir(folder, files);
 			File.WriteAllBytes(System.IO.Path.Combine(folder, FileName + ".I" + info.SubKeys.Count.ToString("00")), new byte[0]);

@@ -56,7 +56,8 @@ Public Class Form1
     ' Begin Login and populate file lists
     Dim t1 As Thread   ' Declare thread.
     ' The local login runs on a second thread while caLogin runs on this one, so both connections
-    ' are made at the same time.
+    ' are made at the same time. myLogin hands its control changes to this thread with the
+    ' controls' Invoke.
     t1 = New Thread(AddressOf Me.myLogin) 'Create thread.
     t1.Start()
 
@@ -73,11 +74,11 @@ Public Class Form1
       ' Empty slots stay in the arrays but not in the combo, so a myDir index is a partition slot,
       ' not a combo position.
       myDir(a) = my.DabStat(a, myPath(a))
-      If myDir(a) <> "" Then ComboBox1.Items.Add(myDir(a))
+      If myDir(a) <> "" Then ComboBox1.Invoke(New Func(Of Object, Integer)(AddressOf ComboBox1.Items.Add), myDir(a))
     Next a
     On Error Resume Next    'used to make sure form is active for Label Errors
-    Label6.Text = my.GetProfileName()
-    ComboBox1.Text = "Select"  'populates the first path.
+    Label6.Invoke(New Action(Of Control, String)(AddressOf SetText), Label6, my.GetProfileName())
+    ComboBox1.Invoke(New Action(Of Control, String)(AddressOf SetText), ComboBox1, "Select")  'populates the first path.
     Exit Sub
 DabError:
     ' Retry re-runs the failing statement. Cancel ends the whole process.
@@ -87,6 +88,11 @@ DabError:
     End If
     ' User chose Cancel.
     End
+  End Sub
+
+  ' myLogin sets control texts through Invoke, so this runs on the thread that owns the control.
+  Private Sub SetText(ByVal target As Control, ByVal text As String)
+    target.Text = text
   End Sub
 #End Region
 
@@ -163,7 +169,9 @@ DabError:
         Exit Sub
       End If
     End If
-' This is also reached by falling through when the switches lack "/NET:" or "/S:".
+    ' Switches without "/NET:" and "/S:" name no host or session, so there is nothing to retry.
+    MsgBox("No CometAnywhere Host and session in the switches " & temp & ". Start with /NET:host /S:session.")
+    End
 caError:
     myerr = Err.GetException
     If MsgBox("Error connecting to Your CometAnywhere Host, make sure you have a session open on the CometAnywhere Host and click Retry. Click Cancel to exit.", MsgBoxStyle.RetryCancel, "Is Comet Loaded?") = MsgBoxResult.Retry Then
@@ -511,7 +519,7 @@ caError:
       keypos = fstat4.KeyPosition
       keymember = fstat4.KeyName
       If clTo.CreateSubKey(file, Todir, keyval, keypos, keymember) = False Then
-        Exit For
+        GoTo ErrHand
       End If
     Next
     ' Keeps the count at 99 when the loop ran through every key.
