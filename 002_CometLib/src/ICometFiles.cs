@@ -2,11 +2,10 @@ namespace CometLib {
     using System.Runtime.InteropServices;
     
     /// <summary>
-    /// The flags value 4288 is the sum of TypeLibTypeFlags FDispatchable (4096), FNonExtensible
-    /// (128) and FDual (64). The interface can therefore be called through its vtable or through
-    /// IDispatch, and late-bound callers cannot add members at run time.
+    /// FDual and FDispatchable let the interface be called through its vtable or through
+    /// IDispatch, and FNonExtensible means late-bound callers cannot add members at run time.
     /// </summary>
-    [System.Runtime.InteropServices.TypeLibTypeAttribute(((short)4288))]
+    [System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FDispatchable | System.Runtime.InteropServices.TypeLibTypeFlags.FNonExtensible | System.Runtime.InteropServices.TypeLibTypeFlags.FDual)]
     [System.Runtime.InteropServices.GuidAttribute("182D6784-4EDA-402A-8023-E554EC1E5760")]
     [System.Runtime.InteropServices.ComImport()]
     public interface ICometFiles {
@@ -48,11 +47,11 @@ namespace CometLib {
         string GetLastErrorString();
         
         /// <summary>
-        /// TypeLibFunc 64 is FHidden. It hides this method from type-library browsers but still
-        /// lets callers use it, and the same holds for every member that carries this value.
+        /// FHidden hides this method from type-library browsers but still lets callers use it, and
+        /// the same holds for every member that carries this flag.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(8)]
-        [System.Runtime.InteropServices.TypeLibFuncAttribute(((short)64))]
+        [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         bool DosErase([System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] string FileName);
         
@@ -61,12 +60,12 @@ namespace CometLib {
         /// DosSeek, DosRead and DosWrite take back.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(9)]
-        [System.Runtime.InteropServices.TypeLibFuncAttribute(((short)64))]
+        [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         int DosOpen([System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] string FileName, [System.Runtime.InteropServices.InAttribute()] int Access);
         
         [System.Runtime.InteropServices.DispIdAttribute(10)]
-        [System.Runtime.InteropServices.TypeLibFuncAttribute(((short)64))]
+        [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         int DosCreate([System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] string FileName, [System.Runtime.InteropServices.InAttribute()] int Attributes);
         
@@ -75,12 +74,12 @@ namespace CometLib {
         /// VARIANT_BOOL. Declaring a different MarshalAs here would break the server contract.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(11)]
-        [System.Runtime.InteropServices.TypeLibFuncAttribute(((short)64))]
+        [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         bool DosClose([System.Runtime.InteropServices.InAttribute()] int Handle);
         
         [System.Runtime.InteropServices.DispIdAttribute(12)]
-        [System.Runtime.InteropServices.TypeLibFuncAttribute(((short)64))]
+        [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         bool DosCommit([System.Runtime.InteropServices.InAttribute()] int Handle);
         
@@ -89,7 +88,7 @@ namespace CometLib {
         /// cannot be expressed through this signature.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(13)]
-        [System.Runtime.InteropServices.TypeLibFuncAttribute(((short)64))]
+        [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         int DosSeek([System.Runtime.InteropServices.InAttribute()] int Handle, [System.Runtime.InteropServices.InAttribute()] int Offset, [System.Runtime.InteropServices.InAttribute()] int Method);
         
@@ -99,7 +98,7 @@ namespace CometLib {
         /// separate value from the string length.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(14)]
-        [System.Runtime.InteropServices.TypeLibFuncAttribute(((short)64))]
+        [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         int DosRead([System.Runtime.InteropServices.InAttribute()] int Handle, [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] out string Buffer, [System.Runtime.InteropServices.InAttribute()] int BuffLength);
         
@@ -108,7 +107,7 @@ namespace CometLib {
         /// the call site like the others.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(15)]
-        [System.Runtime.InteropServices.TypeLibFuncAttribute(((short)64))]
+        [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         int DosWrite([System.Runtime.InteropServices.InAttribute()] int Handle, [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] string Buffer, [System.Runtime.InteropServices.InAttribute()] int BuffLength = -1);
         
@@ -117,7 +116,7 @@ namespace CometLib {
         /// receive two handles for one Lun.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(16)]
-        [System.Runtime.InteropServices.TypeLibFuncAttribute(((short)64))]
+        [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         int GetDosHandles([System.Runtime.InteropServices.InAttribute()] int Lun, out int KeyHandle);
         
@@ -166,7 +165,7 @@ namespace CometLib {
         /// managed side does not check it.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(24)]
-        [System.Runtime.InteropServices.TypeLibFuncAttribute(((short)64))]
+        [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         bool CreateContigFile([System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] string FileName, [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] string Directory, [System.Runtime.InteropServices.InAttribute()] int RecordSize, [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] string FillChar, [System.Runtime.InteropServices.InAttribute()] int NumRecords);
         
@@ -179,7 +178,7 @@ namespace CometLib {
         bool CreateTextFile([System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] string FileName, [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] string Directory, [System.Runtime.InteropServices.InAttribute()] int RecordSize);
         
         [System.Runtime.InteropServices.DispIdAttribute(27)]
-        [System.Runtime.InteropServices.TypeLibFuncAttribute(((short)64))]
+        [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         bool CreateObjectFile([System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] string FileName, [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] string Directory);
         
@@ -314,12 +313,12 @@ namespace CometLib {
         /// take that same Dab.
         /// </summary>
         [System.Runtime.InteropServices.DispIdAttribute(52)]
-        [System.Runtime.InteropServices.TypeLibFuncAttribute(((short)64))]
+        [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         bool Access([System.Runtime.InteropServices.InAttribute()] int Dab, [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] string Directory, [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] string Path);
         
         [System.Runtime.InteropServices.DispIdAttribute(53)]
-        [System.Runtime.InteropServices.TypeLibFuncAttribute(((short)64))]
+        [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         bool UnAccess([System.Runtime.InteropServices.InAttribute()] int Dab);
         
@@ -400,27 +399,27 @@ namespace CometLib {
         bool ServerSnapshot([System.Runtime.InteropServices.InAttribute()] int Lun);
         
         [System.Runtime.InteropServices.DispIdAttribute(66)]
-        [System.Runtime.InteropServices.TypeLibFuncAttribute(((short)64))]
+        [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         bool RunNotify([System.Runtime.InteropServices.InAttribute()] int RunType, [System.Runtime.InteropServices.InAttribute()] [System.Runtime.InteropServices.MarshalAsAttribute(System.Runtime.InteropServices.UnmanagedType.BStr)] string RunProgram);
         
         [System.Runtime.InteropServices.DispIdAttribute(67)]
-        [System.Runtime.InteropServices.TypeLibFuncAttribute(((short)64))]
+        [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         bool Exit();
         
         [System.Runtime.InteropServices.DispIdAttribute(68)]
-        [System.Runtime.InteropServices.TypeLibFuncAttribute(((short)64))]
+        [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         bool WatchQDirAdd([System.Runtime.InteropServices.InAttribute()] int Dab);
         
         [System.Runtime.InteropServices.DispIdAttribute(69)]
-        [System.Runtime.InteropServices.TypeLibFuncAttribute(((short)64))]
+        [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         void WatchQDirClear();
         
         [System.Runtime.InteropServices.DispIdAttribute(70)]
-        [System.Runtime.InteropServices.TypeLibFuncAttribute(((short)64))]
+        [System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
         [System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
         void WatchQDirEnable([System.Runtime.InteropServices.InAttribute()] bool Enable);
         

@@ -30,29 +30,8 @@ namespace CometLib
 
 		private void Init()
 		{
-			System.Runtime.InteropServices.UCOMIConnectionPoint tmp = null;
-			System.Guid _ICometEventsGUID = new System.Guid(new byte[]
-			{
-				0xb5,
-				0x1b,
-				0x77,
-				0x8a,
-				0xf4,
-				0x67,
-				0x1f,
-				0x40,
-				0x8f,
-				0xc1,
-				0x2f,
-				0x26,
-				0x93,
-				0xf6,
-				0x1f,
-				0xf5
-			});
-
-			m_ConnectionPointContainer.FindConnectionPoint(ref _ICometEventsGUID, out tmp);
-			m_ConnectionPoint = (System.Runtime.InteropServices.UCOMIConnectionPoint)tmp;
+			System.Guid _ICometEventsGUID = typeof(_ICometEvents).GUID;
+			m_ConnectionPointContainer.FindConnectionPoint(ref _ICometEventsGUID, out m_ConnectionPoint);
 			m_aEventSinkHelpers = new System.Collections.ArrayList();
 		}
 
@@ -172,14 +151,14 @@ namespace CometLib
 	}
 
 	[System.Runtime.InteropServices.ComImportAttribute()]
-	[System.Runtime.InteropServices.TypeLibTypeAttribute((short)2)]
+	[System.Runtime.InteropServices.TypeLibTypeAttribute(System.Runtime.InteropServices.TypeLibTypeFlags.FCanCreate)]
 	[System.Runtime.InteropServices.ClassInterfaceAttribute(System.Runtime.InteropServices.ClassInterfaceType.None)]
 	[System.Runtime.InteropServices.GuidAttribute("15617EC1-746C-40AC-824E-CEFD32C1375B")]
 	public class CometFileStatusClass : ICometFileStatus, CometFileStatus
 	{
 		[System.Runtime.CompilerServices.MethodImplAttribute(System.Runtime.CompilerServices.MethodImplOptions.InternalCall)]
 		[System.Runtime.InteropServices.DispIdAttribute(1)]
-		[System.Runtime.InteropServices.TypeLibFuncAttribute((short)0x40)]
+		[System.Runtime.InteropServices.TypeLibFuncAttribute(System.Runtime.InteropServices.TypeLibFuncFlags.FHidden)]
 		public virtual extern void SetFileInfo([System.Runtime.InteropServices.In] ref byte pVal);
 	}
 
