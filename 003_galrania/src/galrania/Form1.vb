@@ -101,40 +101,39 @@ DabError:
     'Note - this reads the connection switches from the command line.
 
     Dim ii As Integer
-    Dim temp As String
+    Dim switches As String
     Dim pos As Integer
-    Dim a As String
+    Dim host As String
     Dim tempsession As String
-    Dim b As Integer
-    Dim myerr As Exception
+    Dim partitions As Integer
 
     'Declare command line to CometAnyware session
-    temp = Command()
-    temp = Trim(temp)
+    switches = Command()
+    switches = Trim(switches)
 
     ' The placeholder still has the "/NET:" and "/S:" form, so the parse below runs on it.
-    If temp = "" Then
-      temp = "/NET:YourIpAddress /S:YourSessionNumber"
+    If switches = "" Then
+      switches = "/NET:YourIpAddress /S:YourSessionNumber"
     End If
 
     'Is the program started with a host and a session?
-    If (Strings.Left(temp, 5) = "/NET:") Then
+    If (Strings.Left(switches, 5) = "/NET:") Then
       ' Strips the five characters of "/NET:".
-      a = Mid(temp, 6)
-      pos = InStr(a, "/S:")
+      host = Mid(switches, 6)
+      pos = InStr(host, "/S:")
       If pos <> 0 Then
         'build project session when started from CometAnywhere 
-        tempsession = "CA" & Mid(a, pos + 3)
-        ' Worked example: for switches "/NET:host /S:5", a is "host /S:5" and pos is 6, so Left(a,
-        ' 4) gives "host". This assumes exactly one character between the host and "/S:".
-        a = Strings.Left(a, pos - 2)
+        tempsession = "CA" & Mid(host, pos + 3)
+        ' Worked example: for switches "/NET:myhost /S:5", host is "myhost /S:5" and pos is 8, so
+        ' Left(host, 6) gives "myhost". This assumes exactly one character between the host and "/S:".
+        host = Strings.Left(host, pos - 2)
 
         ' Access my project CometAnywhere
         On Error GoTo caError
-        ca.Initialize2("ca", a, -1, 50, 51)
+        ca.Initialize2("ca", host, -1, 50, 51)
 
         On Error Resume Next    'used to make sure form is active for Label Errors
-        Label7.Text = a      'just to let us know where we are connected.
+        Label7.Text = host      'just to let us know where we are connected.
 
         'You will get a list of your partitions by opening  CometAnywhere session.
         'This works just like other partitions on upper comets, just open them.
@@ -145,14 +144,14 @@ DabError:
           End
         End If
 
-        ' b counts only the records stored, so caDir and caPath stay filled from 0 to b-1 for the
-        ' Access loop below.
+        ' partitions counts only the records stored, so caDir and caPath stay filled from 0 to
+        ' partitions-1 for the Access loop below.
         For ii = 0 To 49
           If (ca.ReadNext(1) = False) Then Exit For
-          caDir(b) = ca.GetRecField(1, 0, 3)
-          caPath(b) = RTrim(ca.GetRecField(1, 3, 254))
-          ComboBox2.Items.Add(caDir(b))
-          b = b + 1
+          caDir(partitions) = ca.GetRecField(1, 0, 3)
+          caPath(partitions) = RTrim(ca.GetRecField(1, 3, 254))
+          ComboBox2.Items.Add(caDir(partitions))
+          partitions = partitions + 1
         Next ii
 
         ' Close Project Session when connected from CometAnywhere
@@ -162,7 +161,7 @@ DabError:
         ca.ClearDabs()
         Dim bb As Integer
         ' Index bb matches the order the names were read from the session file.
-        For bb = 0 To b - 1
+        For bb = 0 To partitions - 1
           ca.Access(bb, caDir(bb), caPath(bb))
         Next bb
         ComboBox2.Text = "Select"
@@ -170,10 +169,9 @@ DabError:
       End If
     End If
     ' Switches without "/NET:" and "/S:" name no host or session, so there is nothing to retry.
-    MsgBox("No CometAnywhere Host and session in the switches " & temp & ". Start with /NET:host /S:session.")
+    MsgBox("No CometAnywhere Host and session in the switches " & switches & ". Start with /NET:host /S:session.")
     End
 caError:
-    myerr = Err.GetException
     If MsgBox("Error connecting to Your CometAnywhere Host, make sure you have a session open on the CometAnywhere Host and click Retry. Click Cancel to exit.", MsgBoxStyle.RetryCancel, "Is Comet Loaded?") = MsgBoxResult.Retry Then
       ' Resume statement resumes at the line that caused the error
       Resume
@@ -204,7 +202,7 @@ caError:
 
   Private Sub PopulateFileList(ByRef cl As CometFiles, ByRef mylist As Object, ByRef otherlist As Object, ByRef combo As Object, ByRef label As Object)
     ' This function populates the file list when the partition changed.
-    Dim a() As String  'dataset for member list
+    Dim files() As String  'dataset for member list
     Dim filecount As Integer
     Dim ii As Integer
     Dim listitem As ListViewItem  'used to populate list
@@ -229,7 +227,7 @@ caError:
 
     'get files from my
     combo.Enabled = False
-    filecount = BatchFstatEx.BatchFStatExList(cl, combo.Text, "", a, ProgressBar1)
+    filecount = BatchFstatEx.BatchFStatExList(cl, combo.Text, "", files, ProgressBar1)
 
     label.Text = CStr(filecount) & " Files"   'shows a file count in a nice visable label
     label.update() 'need to update or won't show immediately, but very fast (two tenths of a second) 
@@ -240,7 +238,7 @@ caError:
       For ii = 0 To filecount - 1
         ' From a string
         Dim str As String
-        str = a(ii)  'get next "100rectest...  654C-001362    Normal"
+        str = files(ii)  'get next "100rectest...  654C-001362    Normal"
 
         'Parse into string array 
         Dim delim As Char, strArray() As String
@@ -370,18 +368,13 @@ caError:
     Dim filename As String   'Name of each file in list
     Dim fromdabpath As String  'The full path of the Dab on the current computer
     Dim todabpath As String  'full path of Dab on selected computer
-    Dim filefrom As String   'full name path of each file
 
     Dim fileno As Integer        'count
-    Dim tempdir As String        'temp keymember field
     Dim keymember As String      'keymember of the keyed file
     Dim keyno As Integer         'count of number of keys in file
     Dim selectedIndices As ListView.SelectedIndexCollection
     Dim filetype As Long
-    Dim ignorevalue As Integer   'used for CometFiles, since the original value is a byref
     Dim numberofkeys As Integer  'number of sub keys in a CometFiles keyed file
-    Dim keyval As String         'size of the key portion of the file if keyed
-    Dim chr As Char                 ' key compare valu to see what character to where (letter or zero)
 
 
     isCancel = False     'set cancel to false.
@@ -464,8 +457,7 @@ caError:
           For keyno = 1 To numberofkeys
             ' do all subkeys in a filename.Inn format
             keymember = CStr(keyno)
-            chr = "0"c
-            keymember = keymember.PadLeft(2, chr)
+            keymember = keymember.PadLeft(2, "0"c)
             keymember = ".I" & keymember
             FileNameLabel1.Text = filename & keymember
             FileNameLabel1.Update()
@@ -500,7 +492,7 @@ caError:
   Private Function MakeSubKeys(ByRef file As String, ByRef dir As String) As Integer
     'Reads the key information of the source keyed file.
     'Sets up a Comet Files Keyed file so that it can handle the indexed information.
-    Dim fstat4
+    Dim keystat
     Dim keyno As Integer ' the count of the number of keys in file.
     Dim keymember As String
     Dim keyval As Integer
@@ -514,10 +506,10 @@ caError:
 
     'Cycle through sub files until no more.
     For keyno = 1 To 99 'Up to 99 keys, may need tot expand in the future.
-      fstat4 = clFrom.KeyStatus(2, keyno)
-      keyval = fstat4.KeySize
-      keypos = fstat4.KeyPosition
-      keymember = fstat4.KeyName
+      keystat = clFrom.KeyStatus(2, keyno)
+      keyval = keystat.KeySize
+      keypos = keystat.KeyPosition
+      keymember = keystat.KeyName
       If clTo.CreateSubKey(file, Todir, keyval, keypos, keymember) = False Then
         GoTo ErrHand
       End If
@@ -539,12 +531,10 @@ ErrHand:
 #Region "DOSCopy Comet Files"
   Private Sub DOSCopyit(ByVal file, ByVal frompath, ByVal topath)
     'This routine copies the files in blocks of 8000 bytes.
-    Dim temp As String
-    Dim errval As Long
+    Dim buffer As String
     Dim intFromfile As Integer
     Dim intToFile As Integer
     Dim readrecsize As Long
-    Dim fromfilesize As Long
     Dim filesize As Integer
     Dim returncode As Integer
 
@@ -570,9 +560,9 @@ ErrHand:
 
     Do
       'read and write next record
-      readrecsize = clFrom.DosRead(intFromfile, temp, 8000)
+      readrecsize = clFrom.DosRead(intFromfile, buffer, 8000)
       Try
-        clTo.DosWrite(intToFile, temp, readrecsize)
+        clTo.DosWrite(intToFile, buffer, readrecsize)
       Catch
         returncode = clTo.LastError
         MsgBox("excp= " & returncode)   'dummy routine to get error code.
@@ -766,30 +756,30 @@ ErrHand:
 
   Public Function PreFilterMessage(ByRef m As Message) As Boolean Implements IMessageFilter.PreFilterMessage
     ' A file has been dropped on the form
-    Dim FileName As Integer
-    Dim FilePath As String
+    Dim FileIndex As Integer
+    Dim FileName As String
     Dim PosLastBackslash As Integer
-    Dim ReturnString As Integer
-    Dim tempdrop As String
+    Dim FileCount As Integer
+    Dim FromPath As String
 
     If m.Msg = WM_DROPFILES Then
       'Figure out how many files were dropped
-      ReturnString = DragQueryFile(m.WParam, -1, Nothing, 0)
+      FileCount = DragQueryFile(m.WParam, -1, Nothing, 0)
 
       'Process them one by one
-      For FileName = 0 To ReturnString
-        Dim TextBoxContents As New System.Text.StringBuilder(256)
-        DragQueryFile(m.WParam, FileName, TextBoxContents, 256) 'Get file name
+      For FileIndex = 0 To FileCount
+        Dim DroppedFile As New System.Text.StringBuilder(256)
+        DragQueryFile(m.WParam, FileIndex, DroppedFile, 256) 'Get file name
         ' A query that yields no name is skipped.
-        If TextBoxContents.Length > 0 Then
+        If DroppedFile.Length > 0 Then
           ' Worked example: for "C:\data\ABC.TXT", the last backslash is at 7. Mid from 9 gives
           ' "ABC.TXT", and Left 8 gives "C:\data\".
-          PosLastBackslash = TextBoxContents.ToString.LastIndexOf("\")
+          PosLastBackslash = DroppedFile.ToString.LastIndexOf("\")
           ' get file name
-          FilePath = Mid(TextBoxContents.ToString, PosLastBackslash + 2)
+          FileName = Mid(DroppedFile.ToString, PosLastBackslash + 2)
           ' get path
-          tempdrop = TextBoxContents.ToString
-          tempdrop = Strings.Left(tempdrop, PosLastBackslash + 1)
+          FromPath = DroppedFile.ToString
+          FromPath = Strings.Left(FromPath, PosLastBackslash + 1)
 
           ' HandleDroppedFiles reads clTo and Todir from these fields, so they are set before the
           ' call.
@@ -797,7 +787,7 @@ ErrHand:
             ' move the file to the left.
             clTo = my
             Todir = ComboBox1.Text
-            HandleDroppedFiles(FilePath, tempdrop, my.Path(Todir) & "\")
+            HandleDroppedFiles(FileName, FromPath, my.Path(Todir) & "\")
 
           End If
 
@@ -805,12 +795,12 @@ ErrHand:
             ' move the file to the right.
             clTo = ca
             Todir = ComboBox2.Text
-            HandleDroppedFiles(FilePath, tempdrop, ca.Path(Todir))
+            HandleDroppedFiles(FileName, FromPath, ca.Path(Todir))
 
           End If
 
         End If
-      Next FileName
+      Next FileIndex
 
       ' UPDATE LISTS
       ' Reinitialize progress bar
@@ -844,11 +834,10 @@ ErrHand:
     ' unformatted sequential).
 
     Dim keyval As Integer   ' size of the key portion of the file.
-    Dim end11 As String 'ext name of DOS file.
+    Dim extension As String 'ext name of DOS file.
 
     'Handle text file types.
-    Dim temperrfile As String    'these values should always be text, not real.
-    Dim temperm As Integer
+    Dim basename As String    'these values should always be text, not real.
 
     If Strings.Left(file, 4) = "QDIR" Then Exit Sub
 
@@ -867,26 +856,26 @@ ErrHand:
     'file name in Windows.
     ' get the extension of the file name, with its dot - this is assumed to be the format
     ' extension in DOS.
-    end11 = Path.GetExtension(file).ToLower()
+    extension = Path.GetExtension(file).ToLower()
 
-    If end11 = ".obj" Then  'this is an object file type.
+    If extension = ".obj" Then  'this is an object file type.
       ' For "PROG.OBJ", the object file is created as "PROG", while the bytes go to "PROG.OBJ",
       ' matching caCopyFile.
-      temperrfile = Strings.Left(file, file.LastIndexOf("."))
-      clTo.Erase(temperrfile, Todir)
-      clTo.CreateObjectFile(temperrfile, Todir)
+      basename = Strings.Left(file, file.LastIndexOf("."))
+      clTo.Erase(basename, Todir)
+      clTo.CreateObjectFile(basename, Todir)
       DOSCopyit(file, frompath, topath)
       Exit Sub
     End If
-    If Strings.Left(end11, 2) = ".i" Then 'this is a keyed file
-      On Error GoTo Whatever
+    If Strings.Left(extension, 2) = ".i" Then 'this is a keyed file
+      On Error GoTo CopyAsText
       ' ".i05" gives 5 and is refused. A suffix like ".idx" fails CInt and falls through to be
       ' copied as text.
-      keyval = CInt(Mid(end11, 3))
+      keyval = CInt(Mid(extension, 3))
       'temp setting for keyed file, don't handle it for now.
       MsgBox("Cannot handle keyed files")
       Exit Sub
-Whatever:
+CopyAsText:
       'Sub file names that do not have all numbers are copied as text files.
       On Error GoTo 0 'reset error trapping (close "on error")
     End If
