@@ -186,9 +186,7 @@ Batch_FstatEx_Error:
     End Function
 
     Private Function ExtractBuff_Byte(ByVal Data() As Byte, ByVal Offset As Integer)
-        Dim Value As Byte
-        Value = Data(Offset)
-        ExtractBuff_Byte = Value
+        ExtractBuff_Byte = Data(Offset)
     End Function
 
     ''' <summary>
