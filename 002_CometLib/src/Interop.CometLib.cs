@@ -49,11 +49,9 @@ namespace CometLib
 				}
 
 				_ICometEvents_SinkHelper _ICometEventsSink = new _ICometEvents_SinkHelper();
-				int cookie = 0;
 				// Each added handler gets its own sink and Advise cookie, which Unadvise needs
 				// later to detach that sink alone.
-				m_ConnectionPoint.Advise(_ICometEventsSink, out cookie);
-				_ICometEventsSink.m_dwCookie = cookie;
+				m_ConnectionPoint.Advise(_ICometEventsSink, out _ICometEventsSink.m_dwCookie);
 				_ICometEventsSink.m_QDirChangedDelegate = handler;
 				m_aEventSinkHelpers.Add(_ICometEventsSink);
 			}
